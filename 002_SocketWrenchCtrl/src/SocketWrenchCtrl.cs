@@ -1,0 +1,598 @@
+namespace SocketWrenchCtrl {
+  using System;
+  using System.Runtime.CompilerServices;
+  using System.Runtime.InteropServices;
+  using System.Runtime.InteropServices.ComTypes;
+
+  /// <summary>
+  /// Runtime-callable wrapper for the ActiveX control. Members are dispatched by DispId, so the
+  /// numbers must match the control's type library. The control is marked licensed, so creating it
+  /// needs a valid license.
+  /// </summary>
+  [ClassInterface(ClassInterfaceType.None)]
+  [ComSourceInterfaces("SocketWrenchCtrl._DSocketWrenchEvents\0\0")]
+  [Guid("33101C03-75C3-11CF-A8A0-444553540000")]
+  [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl | TypeLibTypeFlags.FLicensed)]
+  [ComImport]
+  public class SocketClass : _DSocketWrench, Socket, _DSocketWrenchEvents_Event {
+    /// <summary>
+    /// PreserveSig hands back the control's short result directly as the return value. Callers must
+    /// check it to detect failure.
+    /// </summary>
+    [DispId(56)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short Read([In] [Out] [MarshalAs(UnmanagedType.BStr)] ref string Buffer, [In] short Length);
+
+    [DispId(57)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short Write([In] [Out] [MarshalAs(UnmanagedType.BStr)] ref string Buffer, [In] short Length);
+
+    [DispId(58)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short Open();
+
+    [DispId(59)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short Connect();
+
+    [DispId(60)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short Listen();
+
+    [DispId(61)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short Flush();
+
+    [DispId(62)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short Cancel();
+
+    [DispId(63)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short Abort();
+
+    [DispId(64)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short Disconnect();
+
+    [DispId(65)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern void Cleanup();
+
+    [DispId(66)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern void Startup();
+
+    /// <summary>
+    /// Indexed property getter exposed as a method. SpecialName marks it as the accessor behind the
+    /// HostAlias property.
+    /// </summary>
+    [DispId(82)]
+    [SpecialName]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    [return: MarshalAs(UnmanagedType.BStr)]
+    public virtual extern string get_HostAlias([In] short Index);
+
+    /// <summary>
+    /// The value read from the socket is returned through the by-ref argument, and the short return
+    /// carries the status.
+    /// </summary>
+    [DispId(83)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short ReadInt([In] [Out] ref short Value);
+
+    [DispId(84)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short ReadLong([In] [Out] ref int Value);
+
+    [DispId(85)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short WriteInt([In] short Value);
+
+    [DispId(86)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short WriteLong([In] int Value);
+
+    /// <summary>
+    /// Value and Length are marshaled as VARIANTs. An omitted Length is passed as a missing
+    /// optional argument, so the control chooses the count.
+    /// </summary>
+    [DispId(87)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short ReadBytes([MarshalAs(UnmanagedType.Struct)] object Value, [MarshalAs(UnmanagedType.Struct)] [Optional] object Length);
+
+    /// <summary>
+    /// Value and Length are marshaled as VARIANTs here as well, and Length may be omitted.
+    /// </summary>
+    [DispId(88)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short WriteBytes([MarshalAs(UnmanagedType.Struct)] object Value, [MarshalAs(UnmanagedType.Struct)] [Optional] object Length);
+
+    /// <summary>
+    /// LocalPort is a signed short, so ports above 32767 must be passed as their wrapped negative
+    /// value. For example, port 40000 is passed as -25536.
+    /// </summary>
+    [DispId(89)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern short Bind([In] [MarshalAs(UnmanagedType.BStr)] string LocalAddress, [In] short LocalPort);
+
+    /// <summary>
+    /// DispId -552 is the standard COM dispatch id for an About box.
+    /// </summary>
+    [DispId(-552)]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    public virtual extern void AboutBox();
+  }
+
+  /// <summary>
+  /// Sink object that the control calls through the connection point. Each instance is advised
+  /// separately and carries exactly one non-null delegate, so every callback for other events is a
+  /// no-op on that instance.
+  /// </summary>
+  [ClassInterface(ClassInterfaceType.None)]
+  [TypeLibType(TypeLibTypeFlags.FHidden)]
+  public sealed class _DSocketWrenchEvents_SinkHelper : _DSocketWrenchEvents {
+    public _DSocketWrenchEvents_AcceptEventHandler m_AcceptDelegate = null;
+    public _DSocketWrenchEvents_BlockingEventHandler m_BlockingDelegate = null;
+    public _DSocketWrenchEvents_CancelEventHandler m_CancelDelegate = null;
+    public _DSocketWrenchEvents_ConnectEventHandler m_ConnectDelegate = null;
+    public _DSocketWrenchEvents_LastErrorEventHandler m_LastErrorDelegate = null;
+    public _DSocketWrenchEvents_ReadEventHandler m_ReadDelegate = null;
+    public _DSocketWrenchEvents_TimeoutEventHandler m_TimeoutDelegate = null;
+    public _DSocketWrenchEvents_TimerEventHandler m_TimerDelegate = null;
+    public _DSocketWrenchEvents_WriteEventHandler m_WriteDelegate = null;
+    public _DSocketWrenchEvents_DisconnectEventHandler m_DisconnectDelegate = null;
+    /// <summary>
+    /// Stays 0 until Advise returns the real cookie for this sink.
+    /// </summary>
+    public int m_dwCookie = 0;
+    
+    /// <summary>
+    /// The by-ref arguments let a handler change the values the control receives back when the
+    /// event returns.
+    /// </summary>
+    public void Accept(ref short a) {
+      if (m_AcceptDelegate != null) m_AcceptDelegate(ref a);
+    }
+    
+    public void Blocking(ref short a, ref short b) {
+      if (m_BlockingDelegate != null) m_BlockingDelegate(ref a, ref b);
+    }
+    
+    public void Cancel(ref short a, ref short b) {
+      if (m_CancelDelegate != null) m_CancelDelegate(ref a, ref b);
+    }
+    
+    public void Connect() {
+      if (m_ConnectDelegate != null) m_ConnectDelegate();
+    }
+    
+    /// <summary>
+    /// All three arguments are passed by reference, so a handler may replace the values and the new
+    /// values go back to the control.
+    /// </summary>
+    public void LastError(ref short a, ref string b, ref short c) {
+      if (m_LastErrorDelegate != null) m_LastErrorDelegate(ref a, ref b, ref c);
+    }
+    
+    public void Read(ref short a, ref short b) {
+      if (m_ReadDelegate != null) m_ReadDelegate(ref a, ref b);
+    }
+    
+    public void Timeout(ref short a, ref short b) {
+      if (m_TimeoutDelegate != null) m_TimeoutDelegate(ref a, ref b);
+    }
+    
+    public void Timer() {
+      if (m_TimerDelegate != null) m_TimerDelegate();
+    }
+    
+    public void Write() {
+      if (m_WriteDelegate != null) m_WriteDelegate();
+    }
+    
+    public void Disconnect() {
+      if (m_DisconnectDelegate != null) m_DisconnectDelegate();
+    }
+
+    /// <summary>
+    /// Internal so that only the event provider in this assembly creates sinks.
+    /// </summary>
+    internal _DSocketWrenchEvents_SinkHelper() {
+    }
+  }
+
+  sealed internal partial class _DSocketWrenchEvents_EventProvider : _DSocketWrenchEvents_Event, IDisposable {
+    IConnectionPointContainer m_ConnectionPointContainer = null;
+    private System.Collections.ArrayList m_aEventSinkHelpers = null;
+    IConnectionPoint m_ConnectionPoint = null;
+
+    /// <summary>
+    /// Finds the control's connection point for the event interface identified by the GUID below.
+    /// Init runs only while m_ConnectionPoint is null and always builds a new empty sink list.
+    /// </summary>
+    private void Init() {
+      IConnectionPoint tempConnectionPoint = null;
+      Guid IID_Dispatch = new Guid(new byte[] { 
+                                                2, 28, 16, 51, 195, 117, 207, 17, 168, 160, 68, 69, 83, 84, 0, 0
+                                              });
+
+      // FindConnectionPoint reports failure if the control exposes no point for this IID, and no
+      // connection is made in that case.
+      m_ConnectionPointContainer.FindConnectionPoint(ref IID_Dispatch, out tempConnectionPoint);
+      m_ConnectionPoint = (IConnectionPoint) tempConnectionPoint;
+      m_aEventSinkHelpers = new System.Collections.ArrayList();
+    }
+
+    public void add_Accept(_DSocketWrenchEvents_AcceptEventHandler handler) {
+      // Every add and remove locks the provider itself, so subscription changes from different
+      // threads do not interleave the list and connection point updates.
+      lock (this) {
+        // This lazily attaches to the control's event connection point on the first subscription,
+        // and again after the last unsubscription released it.
+        if (m_ConnectionPoint == null) Init();
+        _DSocketWrenchEvents_SinkHelper helper = new _DSocketWrenchEvents_SinkHelper();
+        int cookie = 0;
+        // Advise runs before the delegate is stored, so for a moment the control holds a sink
+        // whose delegates are all null. Any event arriving then hits the null checks and is
+        // dropped. If Advise throws, the helper is never added to the list and no cookie is kept.
+        m_ConnectionPoint.Advise(helper, out cookie);
+        // The cookie must be kept on the helper because Unadvise needs it later.
+        helper.m_dwCookie = cookie;
+        helper.m_AcceptDelegate = handler;
+        // The list keeps each advised helper reachable and lets remove find it by delegate.
+        m_aEventSinkHelpers.Add(helper);
+      }
+    }
+
+    public void remove_Accept(_DSocketWrenchEvents_AcceptEventHandler handler) {
+      lock (this) {
+        if (m_aEventSinkHelpers != null) {
+          // The count is taken before RemoveAt and the loop breaks right after a removal, so the
+          // index shift after removal never affects the loop.
+          int helperCnt = m_aEventSinkHelpers.Count;
+          for (int i = 0; i < helperCnt; ++i) {
+            _DSocketWrenchEvents_SinkHelper helper = (_DSocketWrenchEvents_SinkHelper) m_aEventSinkHelpers[i];
+            // Only the first helper whose delegate equals the handler is removed. A handler added
+            // twice has two helpers and needs two removals.
+            if (helper.m_AcceptDelegate != null && helper.m_AcceptDelegate.Equals(handler) == true) {
+              m_aEventSinkHelpers.RemoveAt(i);
+              // The cookie is the one Advise returned for this helper. Unadvise stops the control
+              // from calling this sink.
+              m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+              // helperCnt still holds the count from before the removal, so a value of 1 means the
+              // list is now empty. Releasing the connection point and nulling both fields returns
+              // the provider to its initial state, and the next add calls Init again. For example,
+              // with two handlers added and both removed, the first removal leaves one helper and
+              // the second releases the point.
+              if (helperCnt <= 1) {
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                m_ConnectionPoint = null;
+                // Nulling the list too keeps the rule that the list and the connection point are
+                // either both null or both set. Remove methods test the list and add methods test
+                // the point.
+                m_aEventSinkHelpers = null;
+              }
+              break;
+            }
+          }
+        }
+      }
+    }
+
+    public void add_Blocking(_DSocketWrenchEvents_BlockingEventHandler handler) {
+      lock (this) {
+        if (m_ConnectionPoint == null) Init();
+        _DSocketWrenchEvents_SinkHelper helper = new _DSocketWrenchEvents_SinkHelper();
+        int cookie = 0;
+        m_ConnectionPoint.Advise(helper, out cookie);
+        helper.m_dwCookie = cookie;
+        helper.m_BlockingDelegate = handler;
+        m_aEventSinkHelpers.Add(helper);
+      }
+    }
+
+    public void remove_Blocking(_DSocketWrenchEvents_BlockingEventHandler handler) {
+      lock (this) {
+        if (m_aEventSinkHelpers != null) {
+          int helperCnt = m_aEventSinkHelpers.Count;
+          for (int i = 0; i < helperCnt; ++i) {
+            _DSocketWrenchEvents_SinkHelper helper = (_DSocketWrenchEvents_SinkHelper) m_aEventSinkHelpers[i];
+            if (helper.m_BlockingDelegate != null && helper.m_BlockingDelegate.Equals(handler) == true) {
+              m_aEventSinkHelpers.RemoveAt(i);
+              m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+              if (helperCnt <= 1) {
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                m_ConnectionPoint = null;
+                m_aEventSinkHelpers = null;
+              }
+              break;
+            }
+          }
+        }
+      }
+    }
+
+    public void add_Cancel(_DSocketWrenchEvents_CancelEventHandler handler) {
+      lock (this) {
+        if (m_ConnectionPoint == null) Init();
+        _DSocketWrenchEvents_SinkHelper helper = new _DSocketWrenchEvents_SinkHelper();
+        int cookie = 0;
+        m_ConnectionPoint.Advise(helper, out cookie);
+        helper.m_dwCookie = cookie;
+        helper.m_CancelDelegate = handler;
+        m_aEventSinkHelpers.Add(helper);
+      }
+    }
+
+    public void remove_Cancel(_DSocketWrenchEvents_CancelEventHandler handler) {
+      lock (this) {
+        if (m_aEventSinkHelpers != null) {
+          int helperCnt = m_aEventSinkHelpers.Count;
+          for (int i = 0; i < helperCnt; ++i) {
+            _DSocketWrenchEvents_SinkHelper helper = (_DSocketWrenchEvents_SinkHelper) m_aEventSinkHelpers[i];
+            if (helper.m_CancelDelegate != null && helper.m_CancelDelegate.Equals(handler) == true) {
+              m_aEventSinkHelpers.RemoveAt(i);
+              m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+              if (helperCnt <= 1) {
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                m_ConnectionPoint = null;
+                m_aEventSinkHelpers = null;
+              }
+              break;
+            }
+          }
+        }
+      }
+    }
+
+    public void add_Connect(_DSocketWrenchEvents_ConnectEventHandler handler) {
+      lock (this) {
+        if (m_ConnectionPoint == null) Init();
+        _DSocketWrenchEvents_SinkHelper helper = new _DSocketWrenchEvents_SinkHelper();
+        int cookie = 0;
+        m_ConnectionPoint.Advise(helper, out cookie);
+        helper.m_dwCookie = cookie;
+        helper.m_ConnectDelegate = handler;
+        m_aEventSinkHelpers.Add(helper);
+      }
+    }
+
+    public void remove_Connect(_DSocketWrenchEvents_ConnectEventHandler handler) {
+      lock (this) {
+        if (m_aEventSinkHelpers != null) {
+          int helperCnt = m_aEventSinkHelpers.Count;
+          for (int i = 0; i < helperCnt; ++i) {
+            _DSocketWrenchEvents_SinkHelper helper = (_DSocketWrenchEvents_SinkHelper) m_aEventSinkHelpers[i];
+            if (helper.m_ConnectDelegate != null && helper.m_ConnectDelegate.Equals(handler) == true) {
+              m_aEventSinkHelpers.RemoveAt(i);
+              m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+              if (helperCnt <= 1) {
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                m_ConnectionPoint = null;
+                m_aEventSinkHelpers = null;
+              }
+              break;
+            }
+          }
+        }
+      }
+    }
+
+    public void add_LastError(_DSocketWrenchEvents_LastErrorEventHandler handler) {
+      lock (this) {
+        if (m_ConnectionPoint == null) Init();
+        _DSocketWrenchEvents_SinkHelper helper = new _DSocketWrenchEvents_SinkHelper();
+        int cookie = 0;
+        m_ConnectionPoint.Advise(helper, out cookie);
+        helper.m_dwCookie = cookie;
+        helper.m_LastErrorDelegate = handler;
+        m_aEventSinkHelpers.Add(helper);
+      }
+    }
+
+    public void remove_LastError(_DSocketWrenchEvents_LastErrorEventHandler handler) {
+      lock (this) {
+        if (m_aEventSinkHelpers != null) {
+          int helperCnt = m_aEventSinkHelpers.Count;
+          for (int i = 0; i < helperCnt; ++i) {
+            _DSocketWrenchEvents_SinkHelper helper = (_DSocketWrenchEvents_SinkHelper) m_aEventSinkHelpers[i];
+            if (helper.m_LastErrorDelegate != null && helper.m_LastErrorDelegate.Equals(handler) == true) {
+              m_aEventSinkHelpers.RemoveAt(i);
+              m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+              if (helperCnt <= 1) {
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                m_ConnectionPoint = null;
+                m_aEventSinkHelpers = null;
+              }
+              break;
+            }
+          }
+        }
+      }
+    }
+
+    public void add_Read(_DSocketWrenchEvents_ReadEventHandler handler) {
+      lock (this) {
+        if (m_ConnectionPoint == null) Init();
+        _DSocketWrenchEvents_SinkHelper helper = new _DSocketWrenchEvents_SinkHelper();
+        int cookie = 0;
+        m_ConnectionPoint.Advise(helper, out cookie);
+        helper.m_dwCookie = cookie;
+        helper.m_ReadDelegate = handler;
+        m_aEventSinkHelpers.Add(helper);
+      }
+    }
+
+    public void remove_Read(_DSocketWrenchEvents_ReadEventHandler handler) {
+      lock (this) {
+        if (m_aEventSinkHelpers != null) {
+          int helperCnt = m_aEventSinkHelpers.Count;
+          for (int i = 0; i < helperCnt; ++i) {
+            _DSocketWrenchEvents_SinkHelper helper = (_DSocketWrenchEvents_SinkHelper) m_aEventSinkHelpers[i];
+            if (helper.m_ReadDelegate != null && helper.m_ReadDelegate.Equals(handler) == true) {
+              m_aEventSinkHelpers.RemoveAt(i);
+              m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+              if (helperCnt <= 1) {
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                m_ConnectionPoint = null;
+                m_aEventSinkHelpers = null;
+              }
+              break;
+            }
+          }
+        }
+      }
+    }
+
+    public void add_Timeout(_DSocketWrenchEvents_TimeoutEventHandler handler) {
+      lock (this) {
+        if (m_ConnectionPoint == null) Init();
+        _DSocketWrenchEvents_SinkHelper helper = new _DSocketWrenchEvents_SinkHelper();
+        int cookie = 0;
+        m_ConnectionPoint.Advise(helper, out cookie);
+        helper.m_dwCookie = cookie;
+        helper.m_TimeoutDelegate = handler;
+        m_aEventSinkHelpers.Add(helper);
+      }
+    }
+
+    public void remove_Timeout(_DSocketWrenchEvents_TimeoutEventHandler handler) {
+      lock (this) {
+        if (m_aEventSinkHelpers != null) {
+          int helperCnt = m_aEventSinkHelpers.Count;
+          for (int i = 0; i < helperCnt; ++i) {
+            _DSocketWrenchEvents_SinkHelper helper = (_DSocketWrenchEvents_SinkHelper) m_aEventSinkHelpers[i];
+            if (helper.m_TimeoutDelegate != null && helper.m_TimeoutDelegate.Equals(handler) == true) {
+              m_aEventSinkHelpers.RemoveAt(i);
+              m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+              if (helperCnt <= 1) {
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                m_ConnectionPoint = null;
+                m_aEventSinkHelpers = null;
+              }
+              break;
+            }
+          }
+        }
+      }
+    }
+
+    public void add_Timer(_DSocketWrenchEvents_TimerEventHandler handler) {
+      lock (this) {
+        if (m_ConnectionPoint == null) Init();
+        _DSocketWrenchEvents_SinkHelper helper = new _DSocketWrenchEvents_SinkHelper();
+        int cookie = 0;
+        m_ConnectionPoint.Advise(helper, out cookie);
+        helper.m_dwCookie = cookie;
+        helper.m_TimerDelegate = handler;
+        m_aEventSinkHelpers.Add(helper);
+      }
+    }
+
+    public void remove_Timer(_DSocketWrenchEvents_TimerEventHandler handler) {
+      lock (this) {
+        if (m_aEventSinkHelpers != null) {
+          int helperCnt = m_aEventSinkHelpers.Count;
+          for (int i = 0; i < helperCnt; ++i) {
+            _DSocketWrenchEvents_SinkHelper helper = (_DSocketWrenchEvents_SinkHelper) m_aEventSinkHelpers[i];
+            if (helper.m_TimerDelegate != null && helper.m_TimerDelegate.Equals(handler) == true) {
+              m_aEventSinkHelpers.RemoveAt(i);
+              m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+              if (helperCnt <= 1) {
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                m_ConnectionPoint = null;
+                m_aEventSinkHelpers = null;
+              }
+              break;
+            }
+          }
+        }
+      }
+    }
+
+    public void add_Write(_DSocketWrenchEvents_WriteEventHandler handler) {
+      lock (this) {
+        if (m_ConnectionPoint == null) Init();
+        _DSocketWrenchEvents_SinkHelper helper = new _DSocketWrenchEvents_SinkHelper();
+        int cookie = 0;
+        m_ConnectionPoint.Advise(helper, out cookie);
+        helper.m_dwCookie = cookie;
+        helper.m_WriteDelegate = handler;
+        m_aEventSinkHelpers.Add(helper);
+      }
+    }
+
+    public void remove_Write(_DSocketWrenchEvents_WriteEventHandler handler) {
+      lock (this) {
+        if (m_aEventSinkHelpers != null) {
+          int helperCnt = m_aEventSinkHelpers.Count;
+          for (int i = 0; i < helperCnt; ++i) {
+            _DSocketWrenchEvents_SinkHelper helper = (_DSocketWrenchEvents_SinkHelper) m_aEventSinkHelpers[i];
+            if (helper.m_WriteDelegate != null && helper.m_WriteDelegate.Equals(handler) == true) {
+              m_aEventSinkHelpers.RemoveAt(i);
+              m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+              if (helperCnt <= 1) {
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                m_ConnectionPoint = null;
+                m_aEventSinkHelpers = null;
+              }
+              break;
+            }
+          }
+        }
+      }
+    }
+
+    public void add_Disconnect(_DSocketWrenchEvents_DisconnectEventHandler handler) {
+      lock (this) {
+        if (m_ConnectionPoint == null) Init();
+        _DSocketWrenchEvents_SinkHelper helper = new _DSocketWrenchEvents_SinkHelper();
+        int cookie = 0;
+        m_ConnectionPoint.Advise(helper, out cookie);
+        helper.m_dwCookie = cookie;
+        helper.m_DisconnectDelegate = handler;
+        m_aEventSinkHelpers.Add(helper);
+      }
+    }
+
+    public void remove_Disconnect(_DSocketWrenchEvents_DisconnectEventHandler handler) {
+      lock (this) {
+        if (m_aEventSinkHelpers != null) {
+          int helperCnt = m_aEventSinkHelpers.Count;
+          for (int i = 0; i < helperCnt; ++i) {
+            _DSocketWrenchEvents_SinkHelper helper = (_DSocketWrenchEvents_SinkHelper) m_aEventSinkHelpers[i];
+            if (helper.m_DisconnectDelegate != null && helper.m_DisconnectDelegate.Equals(handler) == true) {
+              m_aEventSinkHelpers.RemoveAt(i);
+              m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+              if (helperCnt <= 1) {
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                m_ConnectionPoint = null;
+                m_aEventSinkHelpers = null;
+              }
+              break;
+            }
+          }
+        }
+      }
+    }
+
+    /// <summary>
+    /// The container is the control instance. The cast throws InvalidCastException if the object
+    /// does not implement IConnectionPointContainer. No connection point is looked up until the
+    /// first handler is added.
+    /// </summary>
+    public _DSocketWrenchEvents_EventProvider(Object container) {
+      m_ConnectionPointContainer = (IConnectionPointContainer) container;
+    }
+
+    /// <summary>
+    /// Finalization is run directly and then suppressed, so cleanup happens once, on Dispose,
+    /// rather than again on the finalizer thread.
+    /// </summary>
+    public void Dispose() {
+      Finalize();
+      System.GC.SuppressFinalize(this);
+    }
+  }
+}
