@@ -15,6 +15,420 @@ namespace SocketWrenchCtrl {
   [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl | TypeLibTypeFlags.FLicensed)]
   [ComImport]
   public class SocketClass : _DSocketWrench, Socket, _DSocketWrenchEvents_Event {
+    [DispId(1)]
+    public virtual extern short Action {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(2)]
+    public virtual extern short AddressFamily {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(27)]
+    public virtual extern bool AtMark {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(3)]
+    public virtual extern short Backlog {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(4)]
+    public virtual extern bool Binary {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(5)]
+    public virtual extern bool Blocking {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(6)]
+    public virtual extern bool Broadcast {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(28)]
+    public virtual extern bool Connected {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(29)]
+    public virtual extern string FirstHost {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(30)]
+    public virtual extern string NextHost {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(7)]
+    public virtual extern string HostAddress {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(8)]
+    public virtual extern string HostFile {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(9)]
+    public virtual extern string HostName {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(10)]
+    public virtual extern bool InLine {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(31)]
+    public virtual extern bool IsBlocked {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(32)]
+    public virtual extern bool IsClosed {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(33)]
+    public virtual extern bool IsReadable {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(34)]
+    public virtual extern bool IsWritable {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(11)]
+    public virtual extern bool KeepAlive {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(35)]
+    public virtual extern bool Listening {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(36)]
+    public virtual extern string LocalAddress {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(37)]
+    public virtual extern string LocalName {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(12)]
+    public virtual extern short LocalPort {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(13)]
+    public virtual extern string LocalService {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(14)]
+    public virtual extern bool Peek {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(38)]
+    public virtual extern string PeerAddress {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(39)]
+    public virtual extern string PeerName {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(40)]
+    public virtual extern string RecvData {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(15)]
+    public virtual extern short RemotePort {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(16)]
+    public virtual extern string RemoteService {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(17)]
+    public virtual extern bool ReuseAddress {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(18)]
+    public virtual extern bool Route {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(41)]
+    public virtual extern string SendData {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(42)]
+    public virtual extern short State {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(43)]
+    public virtual extern short Shutdown {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(19)]
+    public virtual extern int Timeout {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(20)]
+    public virtual extern bool Urgent {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(44)]
+    public virtual extern string Vendor {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(45)]
+    public virtual extern string Version {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(21)]
+    public virtual extern int Interval {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(22)]
+    public virtual extern short RecvLen {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(46)]
+    public virtual extern short RecvNext {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(23)]
+    public virtual extern short SendLen {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(47)]
+    public virtual extern short BufferSize {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(48)]
+    public virtual extern short Protocol {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(49)]
+    public virtual extern short SocketType {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(50)]
+    public virtual extern short Accept {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(51)]
+    public virtual extern short Handle {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(24)]
+    public virtual extern short LastError {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(52)]
+    public virtual extern string Library {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(53)]
+    public virtual extern string PortString {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(25)]
+    public virtual extern bool AutoResolve {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(26)]
+    public virtual extern short Linger {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(54)]
+    public virtual extern int MaxDatagram {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(55)]
+    public virtual extern short MaxSockets {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(67)]
+    public virtual extern bool Trace {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(68)]
+    public virtual extern string TraceFile {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(69)]
+    public virtual extern int TraceFlags {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(70)]
+    public virtual extern short PeerPort {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(71)]
+    public virtual extern short AdapterCount {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(72)]
+    public virtual extern string BindAddress {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(73)]
+    public virtual extern enumByteOrder ByteOrder {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(74)]
+    public virtual extern bool NoDelay {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(75)]
+    public virtual extern string PhysicalAddress {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(76)]
+    public virtual extern short RecvInt {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(77)]
+    public virtual extern int RecvLong {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(78)]
+    public virtual extern bool ReservedPort {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(79)]
+    public virtual extern short SendInt {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
+    [DispId(80)]
+    public virtual extern int SendLong {
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] get;
+      [MethodImplAttribute(MethodImplOptions.InternalCall)] set;
+    }
+
     /// <summary>
     /// PreserveSig hands back the control's short result directly as the return value. Callers must
     /// check it to detect failure.
@@ -62,6 +476,12 @@ namespace SocketWrenchCtrl {
     [DispId(66)]
     [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
     public virtual extern void Startup();
+
+    [DispId(81)]
+    [SpecialName]
+    [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+    [return: MarshalAs(UnmanagedType.BStr)]
+    public virtual extern string get_AdapterAddress([In] short Index);
 
     /// <summary>
     /// Indexed property getter exposed as a method. SpecialName marks it as the accessor behind the
@@ -122,6 +542,66 @@ namespace SocketWrenchCtrl {
     [DispId(-552)]
     [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
     public virtual extern void AboutBox();
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void add_Accept(_DSocketWrenchEvents_AcceptEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void remove_Accept(_DSocketWrenchEvents_AcceptEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void add_Blocking(_DSocketWrenchEvents_BlockingEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void remove_Blocking(_DSocketWrenchEvents_BlockingEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void add_Cancel(_DSocketWrenchEvents_CancelEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void remove_Cancel(_DSocketWrenchEvents_CancelEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void add_Connect(_DSocketWrenchEvents_ConnectEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void remove_Connect(_DSocketWrenchEvents_ConnectEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void add_LastError(_DSocketWrenchEvents_LastErrorEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void remove_LastError(_DSocketWrenchEvents_LastErrorEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void add_Read(_DSocketWrenchEvents_ReadEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void remove_Read(_DSocketWrenchEvents_ReadEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void add_Timeout(_DSocketWrenchEvents_TimeoutEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void remove_Timeout(_DSocketWrenchEvents_TimeoutEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void add_Timer(_DSocketWrenchEvents_TimerEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void remove_Timer(_DSocketWrenchEvents_TimerEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void add_Write(_DSocketWrenchEvents_WriteEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void remove_Write(_DSocketWrenchEvents_WriteEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void add_Disconnect(_DSocketWrenchEvents_DisconnectEventHandler handler);
+
+    [MethodImplAttribute(MethodImplOptions.InternalCall)]
+    public virtual extern void remove_Disconnect(_DSocketWrenchEvents_DisconnectEventHandler handler);
   }
 
   /// <summary>
@@ -584,6 +1064,28 @@ namespace SocketWrenchCtrl {
     /// </summary>
     public _DSocketWrenchEvents_EventProvider(Object container) {
       m_ConnectionPointContainer = (IConnectionPointContainer) container;
+    }
+
+    /// <summary>
+    /// Unadvises every sink still in the list and releases the connection point, as the last
+    /// remove does. What COM throws at cleanup is swallowed.
+    /// </summary>
+#pragma warning disable 465 // Dispose calls it by this name
+    void Finalize() {
+#pragma warning restore 465
+      lock (this) {
+        try {
+          if (m_ConnectionPoint != null) {
+            foreach (_DSocketWrenchEvents_SinkHelper helper in m_aEventSinkHelpers) {
+              m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+            }
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+          }
+        } catch (Exception) {
+        }
+        m_ConnectionPoint = null;
+        m_aEventSinkHelpers = null;
+      }
     }
 
     /// <summary>
