@@ -33,10 +33,12 @@ Public Class MainWindowTests
         Save("Office")
         Assert.Equal({"Home", "Office"}, Run(Function() Window.cmbConnectionNames.Items.Cast(Of String)().ToArray()))
         Assert.Equal("Home", Run(Function() Window.cmbConnectionNames.Text))
-        Assert.False(MessageOpen())
+        Assert.Null(OpenMessage())
 
         Click(Sub() Window.cmbConnectionNames.SelectedIndex = 1)
         Assert.Equal("Do you want to connect to Office now?", AnswerMessage("No"))
+        ' A user's next choice comes later: Mono's combo box may still be settling the last one.
+        Thread.Sleep(500)
         Assert.Empty(Log())
         Click(Sub() Window.cmbConnectionNames.SelectedIndex = 0)
         Assert.Equal("Do you want to connect to Home now?", AnswerMessage("Yes"))
@@ -50,7 +52,7 @@ Public Class MainWindowTests
         NewPhoneBook()
         Click(AddressOf Window.RefreshConnections)
         Assert.Equal(-1, Run(Function() Window.cmbConnectionNames.SelectedIndex))
-        Assert.False(MessageOpen())
+        Assert.Null(OpenMessage())
 
         Click(AddressOf Window.tsbConnect.PerformClick)
         Assert.Equal("Unable to connect to Office", AnswerMessage("OK"))

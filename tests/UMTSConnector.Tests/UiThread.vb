@@ -14,6 +14,7 @@ Friend Module UiThread
     Sub New()
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Root, "data"))
         Directory.CreateDirectory(Root)
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Directory.Delete(Root, True)
         Dim handler As String = Path.Combine(Root, "xdg-open")
         File.WriteAllText(handler, "#!/bin/sh" & vbLf & "echo ""$@"" >> '" & Opened & "'" & vbLf)
         Process.Start("chmod", "+x " & handler).WaitForExit()
@@ -97,23 +98,38 @@ Friend Module UiThread
     End Function
 
     ''' <summary>
-    ''' The text of the message box that is open, after a click on its button. Mono's message box is a
-    ''' form of its own that keeps its text in the field msgbox_text.
+    ''' The message box that is open, if one is. Mono's message box is a form of its own that keeps
+    ''' its text in the field msgbox_text.
+    ''' </summary>
+    Private Function MessageBox() As Form
+        Return Run(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible))
+    End Function
+
+    Private Function TextOf(ByVal box As Form) As String
+        Return CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+    End Function
+
+    ''' <summary>
+    ''' The text of the message box that is open, after a click on its button.
     ''' </summary>
     Function AnswerMessage(ByVal button As String) As String
         Dim box As Form = Nothing
         WaitFor(Function()
-                    box = Run(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm"))
+                    box = MessageBox()
                     Return box IsNot Nothing
                 End Function)
-        Return Run(Function()
-                       box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
-                       Return CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
-                   End Function)
+        Dim text As String = TextOf(box)
+        Run(Sub() box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick())
+        WaitFor(Function() box.IsDisposed OrElse Not box.Visible)
+        Return text
     End Function
 
-    Function MessageOpen() As Boolean
-        Return Run(Function() Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name = "MessageBoxForm"))
+    ''' <summary>
+    ''' The text of a message box that is open, or Nothing.
+    ''' </summary>
+    Function OpenMessage() As String
+        Dim box As Form = MessageBox()
+        Return If(box Is Nothing, Nothing, TextOf(box))
     End Function
 
     ''' <summary>
