@@ -3,18 +3,18 @@
 ''' <summary>
 ''' Runs the program's default form instances on one UI thread, as the program does (My.Forms holds
 ''' them per thread), and lets the tests act on them from outside. Everything the program writes (its
-''' settings, the dialer's phonebook) goes to a new temporary folder, and the system's mail handler
-''' is a script that notes what it was handed.
+''' settings, the dialer's phonebook) goes to a folder beside the tests that each run makes anew, and
+''' the system's mail handler is a script that notes what it was handed.
 ''' </summary>
 Friend Module UiThread
-    Friend ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "umts-tests-" & Guid.NewGuid().ToString("N"))
+    Friend ReadOnly Root As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "home")
     Friend ReadOnly Opened As String = Path.Combine(Root, "opened.txt")
     Private ReadOnly Marshaller As Control
 
     Sub New()
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Root, "data"))
+        If Directory.Exists(Root) Then Directory.Delete(Root, True)
         Directory.CreateDirectory(Root)
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Directory.Delete(Root, True)
         Dim handler As String = Path.Combine(Root, "xdg-open")
         File.WriteAllText(handler, "#!/bin/sh" & vbLf & "echo ""$@"" >> '" & Opened & "'" & vbLf)
         Process.Start("chmod", "+x " & handler).WaitForExit()
@@ -101,7 +101,7 @@ Friend Module UiThread
     ''' The message box that is open, if one is. Mono's message box is a form of its own that keeps
     ''' its text in the field msgbox_text.
     ''' </summary>
-    Private Function MessageBox() As Form
+    Private Function OpenMessageBox() As Form
         Return Run(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible))
     End Function
 
@@ -115,7 +115,7 @@ Friend Module UiThread
     Function AnswerMessage(ByVal button As String) As String
         Dim box As Form = Nothing
         WaitFor(Function()
-                    box = MessageBox()
+                    box = OpenMessageBox()
                     Return box IsNot Nothing
                 End Function)
         Dim text As String = TextOf(box)
@@ -128,7 +128,7 @@ Friend Module UiThread
     ''' The text of a message box that is open, or Nothing.
     ''' </summary>
     Function OpenMessage() As String
-        Dim box As Form = MessageBox()
+        Dim box As Form = OpenMessageBox()
         Return If(box Is Nothing, Nothing, TextOf(box))
     End Function
 
