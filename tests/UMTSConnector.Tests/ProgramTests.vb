@@ -44,7 +44,7 @@ Public Class ProgramTests
         End Try
     End Sub
 
-    <Fact(Skip:="Mono 6.8 hands no URL to xdg-open: Process.Start throws Win32Exception before it runs")>
+    <Fact(Skip:="Mono 6.8 finds xdg-open but never runs it: Process.Start throws Win32Exception for every URL")>
     Public Sub RegisterHereHandsTheMailAddressToTheMailHandler()
         Dim nag As dlgNagscreen = OpenForm(Of dlgNagscreen)(Before)
         nag.Invoke(New MethodInvoker(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(nag.LinkLabel1, {New LinkLabelLinkClickedEventArgs(nag.LinkLabel1.Links(0))})))
