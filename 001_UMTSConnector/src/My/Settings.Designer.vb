@@ -2,7 +2,7 @@ Namespace My
 
     ''' <summary>
     ''' The program's settings. All are user-scoped, so My.Settings.Save writes them to the user's
-    ''' user.config; the defaults stand in UMTSConnector.exe.config.
+    ''' user.config; the defaults are the DefaultSettingValue attributes below.
     ''' </summary>
     Partial Friend NotInheritable Class MySettings
         Inherits Global.System.Configuration.ApplicationSettingsBase
