@@ -514,12 +514,13 @@ namespace SocketWrenchCtrl {
     public virtual extern short WriteLong([In] int Value);
 
     /// <summary>
-    /// Value and Length are marshaled as VARIANTs. An omitted Length is passed as a missing
-    /// optional argument, so the control chooses the count.
+    /// Value and Length are marshaled as VARIANTs, and Value by reference, so the bytes read come
+    /// back in it. An omitted Length is passed as a missing optional argument, so the control
+    /// chooses the count.
     /// </summary>
     [DispId(87)]
     [MethodImplAttribute(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-    public virtual extern short ReadBytes([MarshalAs(UnmanagedType.Struct)] object Value, [MarshalAs(UnmanagedType.Struct)] [Optional] object Length);
+    public virtual extern short ReadBytes([In] [Out] [MarshalAs(UnmanagedType.Struct)] ref object Value, [MarshalAs(UnmanagedType.Struct)] [Optional] object Length);
 
     /// <summary>
     /// Value and Length are marshaled as VARIANTs here as well, and Length may be omitted.
@@ -1089,8 +1090,8 @@ namespace SocketWrenchCtrl {
     }
 
     /// <summary>
-    /// Finalization is run directly and then suppressed, so cleanup happens once, on Dispose,
-    /// rather than again on the finalizer thread.
+    /// Runs the provider's own Finalize above, a plain method that the GC never calls, so cleanup
+    /// happens on Dispose alone.
     /// </summary>
     public void Dispose() {
       Finalize();

@@ -1919,7 +1919,7 @@ namespace AxSocketWrenchCtrl
         /// A call that leaves out the length goes through reflection, shown below. The two-argument
         /// overload binds directly.
         /// </summary>
-        public virtual short ReadBytes(object value)
+        public virtual short ReadBytes(ref object value)
         {
             if ((this.ocx == null))
             {
@@ -1942,6 +1942,7 @@ namespace AxSocketWrenchCtrl
             // as in the other wrappers. The unboxing cast works only if the boxed result is
             // exactly a short.
             short retVal = (short) m.Invoke(ocx, args);
+            value = args[0];
 
             return retVal;
         }
@@ -1950,13 +1951,13 @@ namespace AxSocketWrenchCtrl
         /// Both arguments are passed as object so that arrays or variants reach the control
         /// unchanged.
         /// </summary>
-        public virtual short ReadBytes(object value, object length)
+        public virtual short ReadBytes(ref object value, object length)
         {
             if ((this.ocx == null))
             {
                 throw new AxHost.InvalidActiveXStateException("ReadBytes", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            short retVal = this.ocx.ReadBytes(value, length);
+            short retVal = this.ocx.ReadBytes(ref value, length);
             return retVal;
         }
         

@@ -1,6 +1,8 @@
 using System;
 using System.Reflection;
 using System.Runtime.InteropServices;
+using System.Runtime.Remoting.Messaging;
+using System.Runtime.Remoting.Proxies;
 using System.Windows.Forms;
 using AxSocketWrenchCtrl;
 using SocketWrenchCtrl;
@@ -41,7 +43,36 @@ public class AxSocketTests
         var socket = new AxSocket();
         Assert.Equal("Invoke:Connect", Refusal(() => socket.Connect()));
         Assert.Equal("Invoke:get_AdapterAddress", Refusal(() => socket.get_AdapterAddress(0)));
-        Assert.Equal("Invoke:ReadBytes", Refusal(() => socket.ReadBytes(new byte[4])));
+        object buffer = new byte[4];
+        Assert.Equal("Invoke:ReadBytes", Refusal(() => socket.ReadBytes(ref buffer)));
+    }
+
+    /// <summary>
+    /// Stands where the control is attached, and answers ReadBytes as COM does: the bytes read come
+    /// back in a new array in Value.
+    /// </summary>
+    class ReadingControl : RealProxy
+    {
+        public ReadingControl() : base(typeof(_DSocketWrench)) { }
+
+        public override IMessage Invoke(IMessage message)
+        {
+            var call = (IMethodCallMessage) message;
+            var read = new byte[] { 1, 2, 3 };
+            return new ReturnMessage((short) 0, new object[] { read, call.Args[1] }, 2, call.LogicalCallContext, call);
+        }
+    }
+
+    [Fact]
+    public void ReadBytesHandsTheBytesReadBackToTheCaller()
+    {
+        var socket = new AxSocket();
+        typeof(AxSocket).GetField("ocx", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(socket, new ReadingControl().GetTransparentProxy());
+        object buffer = new byte[3], counted = new byte[3];
+        Assert.Equal(0, socket.ReadBytes(ref buffer));
+        Assert.Equal(0, socket.ReadBytes(ref counted, 3));
+        Assert.Equal(new byte[] { 1, 2, 3 }, buffer);
+        Assert.Equal(new byte[] { 1, 2, 3 }, counted);
     }
 
     [Fact]
