@@ -136,8 +136,9 @@ Public Class frmMain
 
         End If
 
-        ' The counter only goes back to Fail_counter after a good ping or a disconnect event. If
-        ' the next ping fails while it is still 0, BadPing redials at once.
+        ' The counter only goes back to Fail_counter after a good ping, a disconnect event or a
+        ' redial in BadPing. If the next ping fails while it is still 0, BadPing sets it back and
+        ' redials at once, so the check below does not redial a second time.
         If ConCount = 0 Then
             ' Connect can open a message box, which keeps handling timer ticks. Stopping the timer
             ' first keeps pings from running while the redial is in progress.
@@ -158,9 +159,11 @@ Public Class frmMain
         nfiBad.Visible = False
     End Sub
     Private Sub BadPing()
-        ' At zero a failed ping redials instead of counting down. This keeps ConCount, and the
-        ' progress bar value, within 0..Fail_counter.
+        ' At zero a failed ping sets the counter back and redials instead of counting down. This
+        ' keeps ConCount, and the progress bar value, within 0..Fail_counter.
         If ConCount = 0 Then
+            ConCount = My.Settings.Fail_counter
+            tspState.Value = ConCount
             Call Reconnect()
         ElseIf ConCount <> 0 Then
             ConCount -= 1
