@@ -4,11 +4,11 @@ namespace SocketWrenchCtrl
     using System.Runtime.CompilerServices;
 
     /// <summary>
-    /// Dispatch-only interface (InterfaceType 2): every call goes through IDispatch by the DispId
+    /// Dispatch-only interface (InterfaceIsIDispatch): every call goes through IDispatch by the DispId
     /// on each member, so the DispIds must match the control's type library while member order here
     /// does not matter.
     /// </summary>
-    [TypeLibType(4112), Guid("33101C01-75C3-11CF-A8A0-444553540000"), ComImport, InterfaceType(2)]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), Guid("33101C01-75C3-11CF-A8A0-444553540000"), ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DSocketWrench
     {
         [DispId(0x1)]
@@ -207,7 +207,7 @@ namespace SocketWrenchCtrl
     /// Source interface for the control's events; a sink must answer these DispIds, which are
     /// separate from the method DispIds above.
     /// </summary>
-    [Guid("33101C02-75C3-11CF-A8A0-444553540000"), InterfaceType(2), TypeLibType(0x1000), ComImport]
+    [Guid("33101C02-75C3-11CF-A8A0-444553540000"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FDispatchable), ComImport]
     public interface _DSocketWrenchEvents
     {
         [DispId(1), MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -245,7 +245,7 @@ namespace SocketWrenchCtrl
     /// are add_X and remove_X methods, since SocketClass already has members named Connect, Read,
     /// Accept and the like.
     /// </summary>
-    [ComEventInterface(typeof(_DSocketWrenchEvents), typeof(_DSocketWrenchEvents_EventProvider)), TypeLibType(16), ComVisible(false)]
+    [ComEventInterface(typeof(_DSocketWrenchEvents), typeof(_DSocketWrenchEvents_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
     public interface _DSocketWrenchEvents_Event
     {
         void add_Accept(_DSocketWrenchEvents_AcceptEventHandler handler);
