@@ -632,16 +632,16 @@ namespace SocketWrenchCtrl {
     /// The by-ref arguments let a handler change the values the control receives back when the
     /// event returns.
     /// </summary>
-    public void Accept(ref short a) {
-      if (m_AcceptDelegate != null) m_AcceptDelegate(ref a);
+    public void Accept(ref short SocketId) {
+      if (m_AcceptDelegate != null) m_AcceptDelegate(ref SocketId);
     }
     
-    public void Blocking(ref short a, ref short b) {
-      if (m_BlockingDelegate != null) m_BlockingDelegate(ref a, ref b);
+    public void Blocking(ref short Status, ref short Cancel) {
+      if (m_BlockingDelegate != null) m_BlockingDelegate(ref Status, ref Cancel);
     }
     
-    public void Cancel(ref short a, ref short b) {
-      if (m_CancelDelegate != null) m_CancelDelegate(ref a, ref b);
+    public void Cancel(ref short Status, ref short Response) {
+      if (m_CancelDelegate != null) m_CancelDelegate(ref Status, ref Response);
     }
     
     public void Connect() {
@@ -652,16 +652,16 @@ namespace SocketWrenchCtrl {
     /// All three arguments are passed by reference, so a handler may replace the values and the new
     /// values go back to the control.
     /// </summary>
-    public void LastError(ref short a, ref string b, ref short c) {
-      if (m_LastErrorDelegate != null) m_LastErrorDelegate(ref a, ref b, ref c);
+    public void LastError(ref short ErrorCode, ref string ErrorString, ref short Response) {
+      if (m_LastErrorDelegate != null) m_LastErrorDelegate(ref ErrorCode, ref ErrorString, ref Response);
     }
     
-    public void Read(ref short a, ref short b) {
-      if (m_ReadDelegate != null) m_ReadDelegate(ref a, ref b);
+    public void Read(ref short DataLength, ref short IsUrgent) {
+      if (m_ReadDelegate != null) m_ReadDelegate(ref DataLength, ref IsUrgent);
     }
     
-    public void Timeout(ref short a, ref short b) {
-      if (m_TimeoutDelegate != null) m_TimeoutDelegate(ref a, ref b);
+    public void Timeout(ref short Status, ref short Response) {
+      if (m_TimeoutDelegate != null) m_TimeoutDelegate(ref Status, ref Response);
     }
     
     public void Timer() {
@@ -689,19 +689,17 @@ namespace SocketWrenchCtrl {
     IConnectionPoint m_ConnectionPoint = null;
 
     /// <summary>
-    /// Finds the control's connection point for the event interface identified by the GUID below.
+    /// Finds the control's connection point for the event interface, by that interface's GUID.
     /// Init runs only while m_ConnectionPoint is null and always builds a new empty sink list.
     /// </summary>
     private void Init() {
       IConnectionPoint tempConnectionPoint = null;
-      Guid IID_Dispatch = new Guid(new byte[] { 
-                                                2, 28, 16, 51, 195, 117, 207, 17, 168, 160, 68, 69, 83, 84, 0, 0
-                                              });
+      Guid IID_DSocketWrenchEvents = typeof(_DSocketWrenchEvents).GUID;
 
       // FindConnectionPoint reports failure if the control exposes no point for this IID, and no
       // connection is made in that case.
-      m_ConnectionPointContainer.FindConnectionPoint(ref IID_Dispatch, out tempConnectionPoint);
-      m_ConnectionPoint = (IConnectionPoint) tempConnectionPoint;
+      m_ConnectionPointContainer.FindConnectionPoint(ref IID_DSocketWrenchEvents, out tempConnectionPoint);
+      m_ConnectionPoint = tempConnectionPoint;
       m_aEventSinkHelpers = new System.Collections.ArrayList();
     }
 
