@@ -1929,11 +1929,9 @@ namespace AxSocketWrenchCtrl
             // that method takes two arguments. Passing Missing.Value in the second slot makes COM
             // interop send the length as an omitted optional argument, so the control decides how
             // many bytes to read.
-            object[] paramsArray = new object[] {
+            object[] args = new object[] {
                     value,
                     Missing.Value};
-
-            object[] args = paramsArray;
             Type t = typeof(SocketWrenchCtrl._DSocketWrench);
             // The method is looked up by name only. If the interface ever gets a second member
             // named ReadBytes, GetMethod throws AmbiguousMatchException.
@@ -1969,12 +1967,9 @@ namespace AxSocketWrenchCtrl
             }
             // Same pattern as the one-argument ReadBytes. Missing.Value marks the length as
             // omitted, so the control picks the amount to write.
-            object[] paramsArray = new object[] {
+            object[] args = new object[] {
                     value,
                     Missing.Value};
-
-
-            object[] args = paramsArray;
             Type t = typeof(SocketWrenchCtrl._DSocketWrench);
             // This is a lookup by name alone, so an overloaded WriteBytes on the interface would
             // make it throw AmbiguousMatchException.
