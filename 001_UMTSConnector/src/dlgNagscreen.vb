@@ -21,7 +21,7 @@ Public Class dlgNagscreen
         Me.Close()
     End Sub
 
-    Private Sub dlgRegister_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgNagscreen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.nagTimer.Start()
         Me.Focus()
     End Sub

@@ -81,7 +81,7 @@ Public Class frmMain
         End If
     End Sub
 
-    Private Sub NotifyIcon1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles nfiGood.MouseDoubleClick
+    Private Sub nfiGood_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles nfiGood.MouseDoubleClick
         Me.WindowState = FormWindowState.Normal
         Me.ShowInTaskbar = True
         Me.Visible = True
