@@ -111,7 +111,6 @@ Public Class frmMain
     'EXPERIMENTAL
     Private Sub mPing_PingCompleted(ByVal sender As Object, ByVal e As System.Net.NetworkInformation.PingCompletedEventArgs) Handles mPing.PingCompleted
 
-        Dim ln As String = ""
         ' Reply is Nothing when the ping ended with an error instead of a reply.
         Dim reply As PingReply = e.Reply
 
